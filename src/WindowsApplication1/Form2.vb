@@ -8,18 +8,18 @@ Public Class Form2
    ''' Closing it moves the main form on from Panel2 to Panel3.
    ''' </summary>
    Private Sub Form2_Close(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-      With Form1
-         .Panel2.Visible = False
-         .Panel3.Visible = True
+      With MzRegistryOptimizer.Main
+         .AnalyzeReg.Visible = False
+         .Results.Visible = True
       End With
    End Sub
 
    Private Sub Form2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-      With Form1
+      With MzRegistryOptimizer.Main
          ' The title follows the main form's button text. Any other text keeps the designer title.
-         If .ToolStripButton1.Text = "Next" Then
+         If .KryptonButton1.Text = "Next" Then
             Me.Text = "Creating new registry hives..."
-         ElseIf .ToolStripButton1.Text = "Apply" Then
+         ElseIf .KryptonButton1.Text = "Apply" Then
             Me.Text = "Applying new registry hives..."
          End If
       End With
