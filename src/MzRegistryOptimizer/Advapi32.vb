@@ -75,7 +75,8 @@ End Enum
 
 ''' <summary>
 ''' Auto selects the Unicode Reg* entry points. VBByRefStr passes each String by reference as a
-''' native string. Registry calls return a Win32 error code, zero on success.
+''' native string; the ones that may be Nothing go by value as LPTStr, which Mono's marshaller takes.
+''' Registry calls return a Win32 error code, zero on success.
 ''' </summary>
 Public Class Advapi32
 
@@ -103,8 +104,8 @@ Public Class Advapi32
     ''' privileges.
     ''' </summary>
     Declare Auto Function RegReplaceKey Lib "advapi32.dll" _
-            (ByVal hKey As IntPtr, <MarshalAs(UnmanagedType.VBByRefStr)> _
-             ByRef lpSubKey As String, <MarshalAs(UnmanagedType.VBByRefStr)> _
+            (ByVal hKey As IntPtr, <MarshalAs(UnmanagedType.LPTStr)> _
+             ByVal lpSubKey As String, <MarshalAs(UnmanagedType.VBByRefStr)> _
              ByRef lpNewFile As String, <MarshalAs(UnmanagedType.VBByRefStr)> _
              ByRef lpOldFile As String) As Integer
 
@@ -122,7 +123,7 @@ Public Class Advapi32
     ''' A Nothing system name looks up the privilege on the local system.
     ''' </summary>
     Declare Auto Function LookupPrivilegeValue Lib "advapi32.dll" _
-        (<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpSystemName As String, _
+        (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpSystemName As String, _
          <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpName As String, _
          ByRef lpLuid As LUID) As Boolean
 

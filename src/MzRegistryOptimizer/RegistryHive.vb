@@ -19,9 +19,9 @@ Friend Class RegistryHive
     Private _Size As Long
     Private _Exists As Boolean
 
-    Private Declare Auto Function QueryDosDevice Lib "kernel32.dll" _
-            (ByVal lpDeviceName As String, _
-             <MarshalAs(UnmanagedType.LPTStr)> ByVal lpTargetPath As String, _
+    Private Declare Unicode Function QueryDosDevice Lib "kernel32.dll" Alias "QueryDosDeviceW" _
+            (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpDeviceName As String, _
+             <MarshalAs(UnmanagedType.LPWStr)> ByVal lpTargetPath As String, _
              ByVal ucchMax As Integer) As Integer
 
     ''' <summary>
@@ -107,7 +107,7 @@ Friend Class RegistryHive
             For i As Integer = 0 To iUBound
 
                 If String.Compare(driveDeviceList(i), dosDevice, True) = 0 Then
-                    prefix = driveList(i).Name.TrimEnd("\"c)
+                    prefix = driveList(i).Name.TrimEnd("\"c, "/"c)
                     Exit For
                 End If
 
@@ -115,7 +115,7 @@ Friend Class RegistryHive
 
         Loop While j < jUBound AndAlso prefix Is Nothing
 
-        If String.IsNullOrEmpty(prefix) Then Return ""
+        If prefix Is Nothing Then Return ""
         ' "\Device\HarddiskVolume2\Windows\...\SYSTEM" becomes "C:\Windows\...\SYSTEM".
         Return prefix & DosDevicePath.Substring(j)
 
