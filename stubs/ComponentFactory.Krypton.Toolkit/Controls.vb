@@ -130,6 +130,13 @@ Namespace ComponentFactory.Krypton.Toolkit
             Palette.Refresh(Me)
         End Sub
 
+        ''' <summary>
+        ''' Mono raises Shown even for a form that closed while it loaded; Windows Forms does not.
+        ''' </summary>
+        Protected Overrides Sub OnShown(ByVal e As EventArgs)
+            If Not IsDisposed Then MyBase.OnShown(e)
+        End Sub
+
     End Class
 
     Public Class KryptonPanel
