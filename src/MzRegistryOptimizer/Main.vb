@@ -266,10 +266,6 @@ Public Class Main
             PB.Maximum = LV.Items.Count + 1
             PB.Value = 1
             Application.DoEvents()
-            Dim BW As New System.ComponentModel.BackgroundWorker
-            AddHandler BW.DoWork, AddressOf Start_Build
-            BW.RunWorkerAsync()
-            Application.DoEvents()
             AnalyzeReg.Visible = True
             RegInfo.Visible = False
             Results.Visible = False
@@ -280,6 +276,12 @@ Public Class Main
             Me.UseWaitCursor = True
             Me.TopMost = True
             KryptonButton1.Text = cmds(2)
+            ' The worker starts once the analyzing panel is up, so that a quick analysis does not
+            ' have its results panel hidden again by the lines above.
+            Dim BW As New System.ComponentModel.BackgroundWorker
+            AddHandler BW.DoWork, AddressOf Start_Build
+            BW.RunWorkerAsync()
+            Application.DoEvents()
             Exit Sub
         End If
         If Results.Visible = True Then
@@ -298,14 +300,19 @@ Public Class Main
         End If
     End Sub
 
+    ''' <summary>
+    ''' Runs on the BackgroundWorker; each change to the form is handed to the form's thread.
+    ''' </summary>
     Private Sub Start_Build()
         TotalSize = 0
         For Each Item As ListViewItem In LV.Items
             Dim RegistryHive = DirectCast(Item.Tag, RegistryHive)
             Dim TempPath As String = RegistryHive.Path & TempFileExt
-            Lanalyzing.Text = anlzng(1) & " " & Item.Text
-            Lpath.Text = anlzng(2) & " " & Item.SubItems(ListViewColumn.Path).Text
-            LSize.Text = anlzng(3) & " " & Item.SubItems(ListViewColumn.Size).Text & " KB"
+            Invoke(New MethodInvoker(Sub()
+                                         Lanalyzing.Text = anlzng(1) & " " & Item.Text
+                                         Lpath.Text = anlzng(2) & " " & Item.SubItems(ListViewColumn.Path).Text
+                                         LSize.Text = anlzng(3) & " " & Item.SubItems(ListViewColumn.Size).Text & " KB"
+                                     End Sub))
             Try
                 ' This local Long hides the nsize field inside the loop, so the field only gets
                 ' its value from the column sum after the loop.
@@ -316,18 +323,26 @@ Public Class Main
                 TotalSize += Int((RegistryHive.Size - nsize) / 1024)
                 ' A hive that did not shrink is unchecked so Apply_New_Registry leaves it alone;
                 ' its NewSize and Rate keep the values set when the list was loaded.
-                If nsize = RegistryHive.Size Then Item.Checked = False : GoTo SkipItem
-                Item.SubItems(ListViewColumn.NewSize).Text = nsize / 1024
-                ' Rate is the new size as a share of the old, one decimal, e.g. 3,145,728 /
-                ' 4,194,304 gives 75.
-                Item.SubItems(ListViewColumn.Rate).Text = Math.Round((nsize / RegistryHive.Size) * 100, 1)
+                If nsize = RegistryHive.Size Then Invoke(New MethodInvoker(Sub() Item.Checked = False)) : GoTo SkipItem
+                Invoke(New MethodInvoker(Sub()
+                                             Item.SubItems(ListViewColumn.NewSize).Text = nsize / 1024
+                                             ' Rate is the new size as a share of the old, one decimal, e.g. 3,145,728 /
+                                             ' 4,194,304 gives 75.
+                                             Item.SubItems(ListViewColumn.Rate).Text = Math.Round((nsize / RegistryHive.Size) * 100, 1)
+                                         End Sub))
             Catch ex As System.ComponentModel.Win32Exception
-                Item.SubItems(ListViewColumn.Error).Text = ex.Message
-                Item.Checked = False
+                Invoke(New MethodInvoker(Sub()
+                                             Item.SubItems(ListViewColumn.Error).Text = ex.Message
+                                             Item.Checked = False
+                                         End Sub))
             End Try
 SkipItem:
-            PB.PerformStep()
+            Invoke(New MethodInvoker(Sub() PB.PerformStep()))
         Next
+        Invoke(New MethodInvoker(AddressOf Show_Build_Results))
+    End Sub
+
+    Private Sub Show_Build_Results()
         AnalyzeReg.Visible = False
         RegInfo.Visible = False
         Results.Visible = True
