@@ -142,8 +142,9 @@ Public Class JobTests
                     Assert.True(File.Exists(Hive("SECURITY") & ".tmp"))
                     Assert.False(File.Exists(Hive("SECURITY") & ".bak"))
                     Assert.Contains("Do you wish to restart your computer now?", boxes.Shown(1))
-                    WaitUntil(Function() File.Exists(Path.Combine(Machine.Folder, "shutdown.log")))
-                    Assert.EndsWith("shutdown -r -t 0: restart requested", File.ReadAllText(Path.Combine(Machine.Folder, "shutdown.log")).Trim())
+                    Dim restarts As String = Path.Combine(Machine.Folder, "shutdown.log")
+                    WaitUntil(Function() File.Exists(restarts) AndAlso File.ReadAllText(restarts).EndsWith(vbLf))
+                    Assert.EndsWith("shutdown -r -t 0: restart requested", File.ReadAllText(restarts).Trim())
                     Assert.Equal(Application.StartupPath & "\MzRegistryOptimizer.exe -optok",
                                  Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\RunOnce", "MzRegistryOptimizer", Nothing))
                     Assert.NotNull(Registry.GetValue(Settings & "\MzRegistryOptimizer", "LastOptimized", Nothing))
