@@ -31,7 +31,7 @@ static const uint32_t privilege_luids[PRIVILEGES] = { 17, 18 };
 static int enabled[PRIVILEGES];
 static intptr_t next_token = 0x100;
 
-#define KEYS 64
+#define KEYS 4096
 static char *keys[KEYS]; /* the kernel name of each open key, "\REGISTRY\MACHINE\SYSTEM" */
 
 /* A file under the Mono registry store, "" for the store itself, or NULL without one; the caller
@@ -102,8 +102,8 @@ static char *hive_file(const char *key)
         end = strstr(line, "</value>");
         if (data && end && strncasecmp(data + 1, volume, sizeof volume - 1) == 0) {
             *end = 0;
+            /* From the backslash that ends the volume's name, which becomes the root. */
             result = unix_path(data + sizeof volume - 1);
-            result[0] = '/';
         }
     }
     fclose(f);
