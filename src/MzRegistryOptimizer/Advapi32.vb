@@ -75,8 +75,8 @@ End Enum
 
 ''' <summary>
 ''' Auto selects the Unicode Reg* entry points. VBByRefStr passes each String by reference as a
-''' native string; the ones that may be Nothing go by value as LPTStr, which Mono's marshaller takes.
-''' Registry calls return a Win32 error code, zero on success.
+''' native string; the ones that may be Nothing go by value as LPTStr, which Mono's marshaller
+''' takes. Registry calls return a Win32 error code, zero on success.
 ''' </summary>
 Public Class Advapi32
 
