@@ -126,54 +126,65 @@ Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Runs on the BackgroundWorker; each change to the form is handed to the form's thread.
+    ''' </summary>
     Private Sub StartBuild(sender As Object, e As DoWorkEventArgs)
-        KryptonButton1.Enabled = False
-        Label2.Visible = True
-        PB.Value = 0
-        ' PB.Step is 1, so the bar advances once per checked hive.
-        PB.Maximum = LV.CheckedItems.Count
-        TopMost = True
+        Invoke(New MethodInvoker(Sub()
+                                     KryptonButton1.Enabled = False
+                                     Label2.Visible = True
+                                     PB.Value = 0
+                                     ' PB.Step is 1, so the bar advances once per checked hive.
+                                     PB.Maximum = LV.CheckedItems.Count
+                                     TopMost = True
+                                 End Sub))
         Dim TotalSize As Integer
         Build(TotalSize)
-        TopMost = False
-        KryptonLabel3.Text = Msg(2).Replace("{0}", TotalSize)
-        MsgBox(Msg(2).Replace("{0}", TotalSize), MsgBoxStyle.Information, "Gartalin Registry Optimizer")
-        KryptonButton3.Enabled = True
-        PB.Visible = False
-        Cursor = Cursors.Default
-        Label2.Visible = False
-        KryptonButton1.Enabled = True
+        Invoke(New MethodInvoker(Sub()
+                                     TopMost = False
+                                     KryptonLabel3.Text = Msg(2).Replace("{0}", TotalSize)
+                                     MsgBox(Msg(2).Replace("{0}", TotalSize), MsgBoxStyle.Information, "Gartalin Registry Optimizer")
+                                     KryptonButton3.Enabled = True
+                                     PB.Visible = False
+                                     Cursor = Cursors.Default
+                                     Label2.Visible = False
+                                     KryptonButton1.Enabled = True
+                                 End Sub))
     End Sub
 
     Private Sub Build(ByRef TotalSize As Integer)
         TotalSize = 0
-        For Each li As ListViewItem In LV.CheckedItems
+        For Each li As ListViewItem In Invoke(New Func(Of Collections.ArrayList)(Function() New Collections.ArrayList(LV.CheckedItems)))
             Dim h As RegistryHive = CType(li.Tag, RegistryHive)
             Dim TempFile As String = h.Path & TempFileExt
-            KryptonLabel3.Text = Msg(1).Replace("{0}", h.Path)
+            Invoke(New MethodInvoker(Sub() KryptonLabel3.Text = Msg(1).Replace("{0}", h.Path)))
             Try
                 Dim Size As Long
                 h.SaveKey(TempFile, Size)
-                ' Adds the KB saved per hive, truncated per hive. For example, 2,097,152 bytes
-                ' shrinking to 1,572,864 adds 512.
-                TotalSize += Int((h.Size - Size) / 1024)
                 ' A copy that is no larger saves nothing, so the row is unchecked and Apply skips
                 ' it.
-                If Size = h.Size Then
-                    li.Checked = False
+                If Size >= h.Size Then
+                    Invoke(New MethodInvoker(Sub() li.Checked = False))
                 Else
-                    ' Here / is floating division, unlike \ in LoadLV, so the KB value can have a
-                    ' fraction.
-                    li.SubItems(3).Text = CStr(Size / 1024)
-                    ' New size as a percent of the old one, to one decimal. For example, 1,572,864
-                    ' of 2,097,152 gives 75.
-                    li.SubItems(4).Text = CStr(Math.Round(Size / h.Size * 100, 1))
+                    ' Adds the KB saved per hive, truncated per hive. For example, 2,097,152 bytes
+                    ' shrinking to 1,572,864 adds 512.
+                    TotalSize += Int((h.Size - Size) / 1024)
+                    Invoke(New MethodInvoker(Sub()
+                                                 ' Here / is floating division, unlike \ in LoadLV, so the KB value can
+                                                 ' have a fraction.
+                                                 li.SubItems(3).Text = CStr(Size / 1024)
+                                                 ' New size as a percent of the old one, to one decimal. For example,
+                                                 ' 1,572,864 of 2,097,152 gives 75.
+                                                 li.SubItems(4).Text = CStr(Math.Round(Size / h.Size * 100, 1))
+                                             End Sub))
                 End If
-            Catch ex As Win32Exception
-                li.SubItems(5).Text = ex.Message
-                li.Checked = False
+            Catch ex As Exception
+                Invoke(New MethodInvoker(Sub()
+                                             li.SubItems(5).Text = ex.Message
+                                             li.Checked = False
+                                         End Sub))
             End Try
-            PB.PerformStep()
+            Invoke(New MethodInvoker(Sub() PB.PerformStep()))
         Next
     End Sub
 
