@@ -305,7 +305,7 @@ Public Class Main
     ''' </summary>
     Private Sub Start_Build()
         TotalSize = 0
-        For Each Item As ListViewItem In LV.Items
+        For Each Item As ListViewItem In Invoke(New Func(Of Collections.ArrayList)(Function() New Collections.ArrayList(LV.Items)))
             Dim RegistryHive = DirectCast(Item.Tag, RegistryHive)
             Dim TempPath As String = RegistryHive.Path & TempFileExt
             Invoke(New MethodInvoker(Sub()
@@ -318,19 +318,19 @@ Public Class Main
                 ' its value from the column sum after the loop.
                 Dim nsize As Long = 0
                 RegistryHive.SaveKey(TempPath, nsize)
+                ' A hive that did not shrink is unchecked so Apply_New_Registry leaves it alone;
+                ' its NewSize and Rate keep the values set when the list was loaded.
+                If nsize >= RegistryHive.Size Then Invoke(New MethodInvoker(Sub() Item.Checked = False)) : GoTo SkipItem
                 ' Int floors each hive's saving to whole KB before adding, e.g. 4,194,304 bytes
                 ' shrinking to 3,145,728 adds 1024 to TotalSize.
                 TotalSize += Int((RegistryHive.Size - nsize) / 1024)
-                ' A hive that did not shrink is unchecked so Apply_New_Registry leaves it alone;
-                ' its NewSize and Rate keep the values set when the list was loaded.
-                If nsize = RegistryHive.Size Then Invoke(New MethodInvoker(Sub() Item.Checked = False)) : GoTo SkipItem
                 Invoke(New MethodInvoker(Sub()
                                              Item.SubItems(ListViewColumn.NewSize).Text = nsize / 1024
                                              ' Rate is the new size as a share of the old, one decimal, e.g. 3,145,728 /
                                              ' 4,194,304 gives 75.
                                              Item.SubItems(ListViewColumn.Rate).Text = Math.Round((nsize / RegistryHive.Size) * 100, 1)
                                          End Sub))
-            Catch ex As System.ComponentModel.Win32Exception
+            Catch ex As Exception
                 Invoke(New MethodInvoker(Sub()
                                              Item.SubItems(ListViewColumn.Error).Text = ex.Message
                                              Item.Checked = False
