@@ -145,7 +145,7 @@ Public Class JobTests
                     Dim restarts As String = Path.Combine(Machine.Folder, "shutdown.log")
                     WaitUntil(Function() File.Exists(restarts) AndAlso File.ReadAllText(restarts).EndsWith(vbLf))
                     Assert.EndsWith("shutdown -r -t 0: restart requested", File.ReadAllText(restarts).Trim())
-                    Assert.Equal(Application.StartupPath & "\MzRegistryOptimizer.exe -optok",
+                    Assert.Equal("""" & Application.StartupPath & "\MzRegistryOptimizer.exe"" -optok",
                                  Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\RunOnce", "MzRegistryOptimizer", Nothing))
                     Assert.NotNull(Registry.GetValue(Settings & "\MzRegistryOptimizer", "LastOptimized", Nothing))
                 End Using

@@ -289,11 +289,12 @@ Public Class Main
             ' whichever answer is given.
             Apply_New_Registry()
             If KryptonMessageBox.Show(Dlgs(2), Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
-                Shell(Environment.SystemDirectory & "\shutdown.exe -r -t 0", AppWinStyle.Hide)
                 ' The -optok argument makes the next start show the success message and close, as
-                ' handled in Form1_Load.
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\RunOnce", "MzRegistryOptimizer", Application.StartupPath & "\MzRegistryOptimizer.exe -optok")
+                ' handled in Form1_Load. Both values are written before the restart starts, and the
+                ' path is quoted for a folder with spaces.
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\RunOnce", "MzRegistryOptimizer", """" & Application.StartupPath & "\MzRegistryOptimizer.exe"" -optok")
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Gartalin Ultimate Tools\MzRegistryOptimizer", "LastOptimized", My.Computer.Clock.GmtTime.ToString)
+                Shell(Environment.SystemDirectory & "\shutdown.exe -r -t 0", AppWinStyle.Hide)
             Else
                 Application.Exit()
             End If
