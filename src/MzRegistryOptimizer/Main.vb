@@ -86,13 +86,16 @@ Public Class Main
     Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         LanguageToolStripMenuItem.DropDownItems.Clear()
         Try
-            ' The list is rebuilt on every opening; a file that fails to load ends the scan for
-            ' the rest because the Try is outside the loop.
+            ' The list is rebuilt on every opening; a file that fails to load is left out and the
+            ' scan goes on with the rest.
             For Each File As String In My.Computer.FileSystem.GetFiles(System.Windows.Forms.Application.StartupPath & "\Languages", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.xml")
-                xmlDoc.Load(File)
-                ' Only files with exactly one MzUltimateTools/MzRegistryOptimizer node are
-                ' offered, named by file name without .xml as Load_Translation expects.
-                If xmlDoc.SelectNodes("MzUltimateTools/MzRegistryOptimizer").Count = 1 Then LanguageToolStripMenuItem.DropDownItems.Add(My.Computer.FileSystem.GetFileInfo(File).Name.Replace(".xml", ""))
+                Try
+                    xmlDoc.Load(File)
+                    ' Only files with exactly one MzUltimateTools/MzRegistryOptimizer node are
+                    ' offered, named by file name without .xml as Load_Translation expects.
+                    If xmlDoc.SelectNodes("MzUltimateTools/MzRegistryOptimizer").Count = 1 Then LanguageToolStripMenuItem.DropDownItems.Add(My.Computer.FileSystem.GetFileInfo(File).Name.Replace(".xml", ""))
+                Catch
+                End Try
             Next
         Catch
         End Try
@@ -229,8 +232,8 @@ Public Class Main
         RegEntries.Text = RInf(2) & " " & LV.Items.Count
         LastOptimized.Text = RInf(3) & " " & lastopt
         ' Back stays disabled on the info view and is enabled again only once an analysis
-        ' finishes.
-        KryptonButton3.Enabled = False
+        ' finishes; a language change on the results view keeps it.
+        KryptonButton3.Enabled = Results.Visible
     End Sub
 
     Private Sub Load_Registry_Values()
