@@ -120,6 +120,10 @@ Public Class ProcessToken : Implements IDisposable
 
         End If
 
+        ' A privilege that the token does not hold still returns success, with
+        ' ERROR_NOT_ALL_ASSIGNED (1300) as the last error.
+        If Marshal.GetLastWin32Error = 1300 Then Throw New Win32Exception(1300)
+
     End Sub
 
     Private disposedValue As Boolean = False        ' To detect redundant calls

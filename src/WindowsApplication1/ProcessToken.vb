@@ -63,6 +63,9 @@ Public Class ProcessToken
         If Not Advapi32.AdjustTokenPrivileges(TokenHandle, False, TokenPrivileges.AllocHGlobal, 0, Nothing, Nothing) Then
             Throw New Win32Exception()
         End If
+        ' A privilege that the token does not hold still returns success, with
+        ' ERROR_NOT_ALL_ASSIGNED (1300) as the last error.
+        If Runtime.InteropServices.Marshal.GetLastWin32Error() = 1300 Then Throw New Win32Exception(1300)
     End Sub
 
 #Region "IDisposable Support"

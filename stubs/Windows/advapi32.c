@@ -143,7 +143,7 @@ int OpenProcessToken(intptr_t process, uint32_t access, intptr_t *token)
 }
 
 /* Enables or removes each privilege of the list for the process; one that the account does not
- * hold stays disabled, and the call then fails. */
+ * hold stays disabled, and the call still succeeds, with ERROR_NOT_ALL_ASSIGNED as the last error. */
 int AdjustTokenPrivileges(intptr_t token, int disable_all, TOKEN_PRIVILEGES *state, uint32_t length,
                           void *previous, uint32_t *return_length)
 {
@@ -160,7 +160,7 @@ int AdjustTokenPrivileges(intptr_t token, int disable_all, TOKEN_PRIVILEGES *sta
         all_assigned &= assigned;
     }
     errno = all_assigned ? 0 : ERROR_NOT_ALL_ASSIGNED;
-    return all_assigned;
+    return 1;
 }
 
 int RegOpenKeyEx(intptr_t key, const char *subkey, uint32_t options, uint32_t access, intptr_t *result)
