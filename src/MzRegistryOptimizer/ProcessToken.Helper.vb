@@ -26,9 +26,11 @@ Public Class ProcessToken : Implements IDisposable
     Public Shared Function GetFromProcessID( _
         ByVal ProcessID As Integer) As ProcessToken
 
-        ' OpenProcessToken only needs query-information access on the process handle.
-        Return GetFromProcessHandle( _
-            Kernel32.OpenProcess(ProcessAccess.QueryInformation, False, ProcessID))
+        ' OpenProcessToken only needs query-information access on the process handle, which is
+        ' closed again once the token is open.
+        Dim ProcessHandle As IntPtr = Kernel32.OpenProcess(ProcessAccess.QueryInformation, False, ProcessID)
+        GetFromProcessID = GetFromProcessHandle(ProcessHandle)
+        Kernel32.CloseHandle(ProcessHandle)
 
     End Function
 
@@ -94,14 +96,15 @@ Public Class ProcessToken : Implements IDisposable
         ByVal LUID As LUID, ByVal Attributes As SePrivilegeAction)
 
         ' A one-entry list, so only this privilege is changed and the others stay as they are.
-        Dim TP As New TokenPrivileges
-        With TP
-            .Add(New LUIDAndAttributes With { _
-                    .LUID = LUID, _
-                    .Attributes = Attributes})
-        End With
+        Using TP As New TokenPrivileges
+            With TP
+                .Add(New LUIDAndAttributes With { _
+                        .LUID = LUID, _
+                        .Attributes = Attributes})
+            End With
 
-        AdjustPrivilege(TP)
+            AdjustPrivilege(TP)
+        End Using
 
     End Sub
 

@@ -94,9 +94,10 @@ Friend Class RegistryEx
     ''' </summary>
     Public Shared Sub SaveKey(ByVal RootKey As String, ByVal NewFile As String)
 
-        ' Try to save hive to new location.
-        Dim res As Integer = Advapi32.RegSaveKey( _
-            GetHKey(RootKey, KeyAccessRights.ALL_ACCESS), NewFile, Nothing)
+        ' Try to save hive to new location, then close the key that GetHKey opened.
+        Dim HKey As IntPtr = GetHKey(RootKey, KeyAccessRights.ALL_ACCESS)
+        Dim res As Integer = Advapi32.RegSaveKey(HKey, NewFile, Nothing)
+        Advapi32.RegCloseKey(HKey)
 
         ' Throw .Net-exception if an error occured.
         If res > 0 Then Throw New Win32Exception(res)
@@ -109,9 +110,10 @@ Friend Class RegistryEx
     ''' </summary>
     Public Shared Sub ReplaceKey(ByVal Key As String, ByVal NewFile As String, ByVal OldFile As String)
 
-        ' Replace hive.
-        Dim res As Integer = Advapi32.RegReplaceKey( _
-            GetHKey(Key, KeyAccessRights.ALL_ACCESS), Nothing, NewFile, OldFile)
+        ' Replace hive, then close the key that GetHKey opened.
+        Dim HKey As IntPtr = GetHKey(Key, KeyAccessRights.ALL_ACCESS)
+        Dim res As Integer = Advapi32.RegReplaceKey(HKey, Nothing, NewFile, OldFile)
+        Advapi32.RegCloseKey(HKey)
 
         ' Throw .Net-exception if an error occured.
         If res > 0 Then Throw New Win32Exception(res)

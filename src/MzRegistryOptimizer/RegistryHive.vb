@@ -58,6 +58,7 @@ Friend Class RegistryHive
 
         Next
 
+        keyHivelist.Close()
         Return result.ToArray
 
     End Function

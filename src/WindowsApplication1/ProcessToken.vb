@@ -19,7 +19,10 @@ Public Class ProcessToken
 
 
     Public Shared Function GetFromProcessID(ProcessID As Integer) As ProcessToken
-        Return GetFromProcessHandle(Kernel32.OpenProcess(ProcessAccess.QueryInformation, False, ProcessID))
+        ' The process handle is closed again once the token is open.
+        Dim ProcessHandle = Kernel32.OpenProcess(ProcessAccess.QueryInformation, False, ProcessID)
+        GetFromProcessID = GetFromProcessHandle(ProcessHandle)
+        Kernel32.CloseHandle(ProcessHandle)
     End Function
 
     Public Shared Function GetFromProcess(Process As Process) As ProcessToken
@@ -49,12 +52,13 @@ Public Class ProcessToken
     End Sub
 
     Public Sub AdjustPrivilege(LUID As LUID, Attributes As SePrivilegeAction)
-        Dim tp As New TokenPrivileges()
-        tp.Add(New LUIDAndAttributes() With {
-                        .LUID = LUID,
-                        .Attributes = Attributes
-               })
-        AdjustPrivilege(tp)
+        Using tp As New TokenPrivileges()
+            tp.Add(New LUIDAndAttributes() With {
+                            .LUID = LUID,
+                            .Attributes = Attributes
+                   })
+            AdjustPrivilege(tp)
+        End Using
     End Sub
 
     Public Sub AdjustPrivilege(TokenPrivileges As TokenPrivileges)

@@ -46,7 +46,9 @@ Friend Class RegistryEx
 
    Public Shared Sub SaveKey(RootKey As String, NewFile As String)
       Dim LRes As Integer
-      LRes = Advapi32.RegSaveKey(GetHKey(RootKey, KeyAccessRights.ALL_ACCESS), NewFile, 0)
+      Dim HKey = GetHKey(RootKey, KeyAccessRights.ALL_ACCESS)
+      LRes = Advapi32.RegSaveKey(HKey, NewFile, 0)
+      Advapi32.RegCloseKey(HKey)
       ' Nonzero results are Win32 error codes. The exception carries the matching system message.
       If LRes > 0 Then
          Throw New ComponentModel.Win32Exception(LRes)
@@ -56,7 +58,9 @@ Friend Class RegistryEx
    Public Shared Sub ReplaceKey(Key As String, NewFile As String, OldFile As String)
       Dim LRes As Int32
       ' Nothing as the subkey means the opened key itself, which must be a hive root.
-      LRes = Advapi32.RegReplaceKey(GetHKey(Key, KeyAccessRights.ALL_ACCESS), Nothing, NewFile, OldFile)
+      Dim HKey = GetHKey(Key, KeyAccessRights.ALL_ACCESS)
+      LRes = Advapi32.RegReplaceKey(HKey, Nothing, NewFile, OldFile)
+      Advapi32.RegCloseKey(HKey)
       If LRes > 0 Then
          Throw New ComponentModel.Win32Exception(LRes)
       End If

@@ -33,6 +33,7 @@ Friend Class RegistryHive
          End With
          RH.Add(Hive)
       Next
+      ListKey.Close()
       Return RH.ToArray
    End Function
 
