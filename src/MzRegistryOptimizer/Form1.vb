@@ -172,15 +172,15 @@ Public Class Form1
                     Invoke(New MethodInvoker(Sub()
                                                  ' Here / is floating division, unlike \ in LoadLV, so the KB value can
                                                  ' have a fraction.
-                                                 li.SubItems(3).Text = CStr(Size / 1024)
+                                                 li.SubItems(ListViewColumn.NewSize).Text = CStr(Size / 1024)
                                                  ' New size as a percent of the old one, to one decimal. For example,
                                                  ' 1,572,864 of 2,097,152 gives 75.
-                                                 li.SubItems(4).Text = CStr(Math.Round(Size / h.Size * 100, 1))
+                                                 li.SubItems(ListViewColumn.Rate).Text = CStr(Math.Round(Size / h.Size * 100, 1))
                                              End Sub))
                 End If
             Catch ex As Exception
                 Invoke(New MethodInvoker(Sub()
-                                             li.SubItems(5).Text = ex.Message
+                                             li.SubItems(ListViewColumn.Error).Text = ex.Message
                                              li.Checked = False
                                          End Sub))
             End Try
@@ -204,7 +204,7 @@ Public Class Form1
                     Catch ex As Win32Exception
                         ' The error goes in the row's error column and the loop goes on to the
                         ' next hive.
-                        li.SubItems(5).Text = ex.Message
+                        li.SubItems(ListViewColumn.Error).Text = ex.Message
                     End Try
                 Else
                     MessageBox.Show(Msg(5).Replace("{0}", h.Path))

@@ -499,11 +499,11 @@ attempt:
                 reslts(3) = node.Item("tr").InnerText
                 KryptonButton5.Text = node.Item("view").InnerText
                 KryptonLabel13.Text = node.Item("rem").InnerText
-                LV.Columns(0).Text = node.Item("na").InnerText
-                LV.Columns(1).Text = node.Item("paths").InnerText
-                LV.Columns(2).Text = node.Item("cskb").InnerText
-                LV.Columns(3).Text = node.Item("nskb").InnerText
-                LV.Columns(4).Text = node.Item("rate").InnerText
+                LV.Columns(ListViewColumn.Name).Text = node.Item("na").InnerText
+                LV.Columns(ListViewColumn.Path).Text = node.Item("paths").InnerText
+                LV.Columns(ListViewColumn.Size).Text = node.Item("cskb").InnerText
+                LV.Columns(ListViewColumn.NewSize).Text = node.Item("nskb").InnerText
+                LV.Columns(ListViewColumn.Rate).Text = node.Item("rate").InnerText
                 KryptonButton6.Text = node.Item("close").InnerText
                 LanguageToolStripMenuItem.Text = node.Item("lan").InnerText
                 ThemeToolStripMenuItem.Text = node.Item("theme").InnerText
