@@ -28,7 +28,7 @@ Public Class Form1
             "You have not created new version of {0} yet"
         }
 
-    Private Sub main_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
         Label2.Visible = False
 
         Dim str As String = Command()
@@ -65,7 +65,7 @@ Public Class Form1
         token.Enable(privilege)
     End Sub
 
-    Private Sub main_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         CleanTempFiles()
     End Sub
 

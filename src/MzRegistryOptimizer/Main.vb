@@ -28,7 +28,7 @@ Public Class Main
 
     ''' <summary>
     ''' The outer Try covers a close before Form_Shown has filled RegistryHives, as when a second
-    ''' instance closes itself in Form1_Load.
+    ''' instance closes itself in Form_Load.
     ''' </summary>
     Private Sub CleanTempFiles()
         Try
@@ -110,7 +110,7 @@ Public Class Main
         End Try
     End Sub
 
-    Private Sub LanToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles LanguageToolStripMenuItem.DropDownItemClicked
+    Private Sub Change_Language(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles LanguageToolStripMenuItem.DropDownItemClicked
         _Language_ = e.ClickedItem.Text
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Gartalin Ultimate Tools", "MzRegistryOptimizer_Language", e.ClickedItem.Text)
         ' The result labels are rebuilt from the stored oldsize, nsize and TotalSize so switching
@@ -166,7 +166,7 @@ Public Class Main
 
 #Region " Form Startup Sub & Function "
 
-    Private Sub Form1_Load() Handles MyBase.Load
+    Private Sub Form_Load() Handles MyBase.Load
         Process.GetCurrentProcess.PriorityBoostEnabled = True
         ' Another process with the same name means an instance is already running, so this one
         ' closes.
@@ -293,7 +293,7 @@ Public Class Main
             Apply_New_Registry()
             If KryptonMessageBox.Show(Dlgs(2), Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
                 ' The -optok argument makes the next start show the success message and close, as
-                ' handled in Form1_Load. Both values are written before the restart starts, and the
+                ' handled in Form_Load. Both values are written before the restart starts, and the
                 ' path is quoted for a folder with spaces.
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\RunOnce", "MzRegistryOptimizer", """" & Application.StartupPath & "\MzRegistryOptimizer.exe"" -optok")
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Gartalin Ultimate Tools\MzRegistryOptimizer", "LastOptimized", My.Computer.Clock.GmtTime.ToString)
