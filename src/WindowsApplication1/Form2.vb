@@ -5,7 +5,7 @@ Namespace WindowsApplication1
 Public Class Form2
 
    ''' <summary>
-   ''' Closing it moves the main form on from Panel2 to Panel3.
+   ''' Closing it moves the main form on from the analyzing panel to the results panel.
    ''' </summary>
    Private Sub Form2_Close(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
       With MzRegistryOptimizer.Main
